@@ -184,11 +184,49 @@ namespace NetMeetingLib
       }
     }
     
+    event _INetMeetingEvents_ConferenceStartedEventHandler _INetMeetingEvents_Event.ConferenceStarted
+    {
+      add { add_ConferenceStarted(value); }
+      remove { remove_ConferenceStarted(value); }
+    }
+    
+    event _INetMeetingEvents_ConferenceEndedEventHandler _INetMeetingEvents_Event.ConferenceEnded
+    {
+      add { add_ConferenceEnded(value); }
+      remove { remove_ConferenceEnded(value); }
+    }
+    
     public _INetMeetingEvents_EventProvider(object container)
     {
       // The cast throws if the object does not expose connection points. No connection point is
       // looked up until the first add.
       m_ConnectionPointContainer = ((IConnectionPointContainer)(container));
+    }
+    
+    public void Finalize()
+    {
+      // Unadvises every sink still listed, then releases the connection point; nothing is thrown.
+      System.Threading.Monitor.Enter(this);
+      try
+      {
+        if ((m_ConnectionPoint != null))
+        {
+          int n = m_aEventSinkHelpers.Count;
+          for (int i = 0; (i < n); i = (i + 1))
+          {
+            _INetMeetingEvents_SinkHelper handlerwithCookie = ((_INetMeetingEvents_SinkHelper)(m_aEventSinkHelpers[i]));
+            m_ConnectionPoint.Unadvise(handlerwithCookie.m_dwCookie);
+          }
+          System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
+        }
+      }
+      catch (System.Exception)
+      {
+      }
+      finally
+      {
+        System.Threading.Monitor.Exit(this);
+      }
     }
     
     public void Dispose()
@@ -216,6 +254,23 @@ namespace NetMeetingLib
     [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.PreserveSig | System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
     [DispId(203)]
     void ConferenceEnded();
+  }
+  
+  [ComEventInterface(typeof(_INetMeetingEvents), typeof(_INetMeetingEvents_EventProvider))]
+  [TypeLibType(TypeLibTypeFlags.FHidden)]
+  [ComVisible(false)]
+  public interface _INetMeetingEvents_Event
+  {
+    event _INetMeetingEvents_ConferenceStartedEventHandler ConferenceStarted;
+    
+    event _INetMeetingEvents_ConferenceEndedEventHandler ConferenceEnded;
+  }
+  
+  [ComImport()]
+  [Guid("5572984E-7A76-11D2-9334-0000F875AE17")]
+  [CoClass(typeof(NetMeetingClass))]
+  public interface NetMeeting : INetMeeting, _INetMeetingEvents_Event
+  {
   }
   
   [ComImport()]
@@ -252,6 +307,10 @@ namespace NetMeetingLib
     [System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
     [DispId(104)]
     public virtual extern void LeaveConference();
+
+    public virtual extern event _INetMeetingEvents_ConferenceStartedEventHandler ConferenceStarted;
+
+    public virtual extern event _INetMeetingEvents_ConferenceEndedEventHandler ConferenceEnded;
   }
   
   [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FHidden)]

@@ -140,8 +140,35 @@ namespace InetCtlsObjects {
         /// The cast throws InvalidCastException if the object is not a connection point container.
         /// Nothing is advised until the first handler is added.
         /// </summary>
+        event global::InetCtlsObjects.DInetEvents_StateChangedEventHandler global::InetCtlsObjects.DInetEvents_Event.StateChanged {
+            add {
+                this.add_StateChanged(value);
+            }
+            remove {
+                this.remove_StateChanged(value);
+            }
+        }
+        
         public DInetEvents_EventProvider(object container) {
             this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
+        }
+        
+        /// <summary>Unadvises every sink still listed and releases the connection point; throws nothing.</summary>
+        public void Finalize() {
+            lock (this) {
+                try {
+                    if ((this.m_ConnectionPoint != null)) {
+                        int count = this.m_aEventSinkHelpers.Count;
+                        for (int index = 0; (index < count); index = (index + 1)) {
+                            global::InetCtlsObjects.DInetEvents_SinkHelper sinkHelper = ((global::InetCtlsObjects.DInetEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                            this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
+                        }
+                        System.Runtime.InteropServices.Marshal.ReleaseComObject(this.m_ConnectionPoint);
+                    }
+                }
+                catch (System.Exception) {
+                }
+            }
         }
         
         public void Dispose() {
@@ -277,6 +304,14 @@ namespace InetCtlsObjects {
         [System.Runtime.InteropServices.DispIdAttribute(-552)]
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         public virtual extern void AboutBox();
+        
+        public virtual extern event global::InetCtlsObjects.DInetEvents_StateChangedEventHandler StateChanged;
+    }
+    
+    [System.Runtime.InteropServices.ComImportAttribute()]
+    [System.Runtime.InteropServices.GuidAttribute("48E59291-9880-11CF-9754-00AA00C00908")]
+    [System.Runtime.InteropServices.CoClassAttribute(typeof(global::InetCtlsObjects.InetClass))]
+    public interface Inet : global::InetCtlsObjects.IInet, global::InetCtlsObjects.DInetEvents_Event {
     }
 
     /// <summary>表示要与 Protocol 属性一起使用的常量。</summary>
@@ -494,6 +529,14 @@ namespace InetCtlsObjects {
         [System.Runtime.InteropServices.DispIdAttribute(32)]
         [System.Runtime.InteropServices.PreserveSigAttribute()]
         void StateChanged(short State);
+    }
+    
+    [System.Runtime.InteropServices.ComEventInterfaceAttribute(typeof(global::InetCtlsObjects.DInetEvents), typeof(global::InetCtlsObjects.DInetEvents_EventProvider))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FHidden)]
+    [System.Runtime.InteropServices.ComVisibleAttribute(false)]
+    public interface DInetEvents_Event {
+        
+        event global::InetCtlsObjects.DInetEvents_StateChangedEventHandler StateChanged;
     }
 }
 #pragma warning restore 1591

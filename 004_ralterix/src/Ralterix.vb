@@ -110,6 +110,7 @@ Erreur_annul_ou_cancel:
 		
 		cheminjeu.text = cheminjeu.text
 		
+        cheminjeu.text = Replace(cheminjeu.text, "Sim/Sim.exe", "Sim\Sim.exe")
         cheminjeu.text = Replace(cheminjeu.text, "Sim\Sim.exe", "")
         Result = "Essai Connection Serveur" & Chr(12) & Chr(13)
         textdial.Text = Result

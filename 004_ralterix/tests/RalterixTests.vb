@@ -13,6 +13,25 @@ Public Class RalterixTests
         Return form
     End Function
 
+    ''' <summary>Goes on from step 4 to step 6 as the host (with the password and counts) or as a player.</summary>
+    Private Shared Function Etape6(ByVal jeu As String, ByVal hote As Boolean, Optional ByVal motDePasse As String = "", Optional ByVal dd As String = "", Optional ByVal ss As String = "") As Ralterix
+        Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", "webkit")
+        Directory.CreateDirectory(Path.Combine(jeu, "Sim", "Scenarios", "Multiplayer"))
+        Dim form As New Ralterix()
+        form.Show()
+        form.host.Checked = hote
+        form.suivant1.PerformClick()
+        form.cheminjeu.Text = jeu & "/Sim/Sim.exe"
+        form.suivant2.PerformClick()
+        form.suivant3.PerformClick()
+        form.suivant4.PerformClick()
+        form.pass.Text = motDePasse
+        form.DD.Text = dd
+        form.SS.Text = ss
+        form.Button3.PerformClick()
+        Return form
+    End Function
+
     <Fact>
     Public Sub OpensAtStepOneAndChoosingTheGameSetsItsPath()
         Using form As New Ralterix()
@@ -53,6 +72,44 @@ Public Class RalterixTests
         Using form As Ralterix = Etape4(ServeurMaj.Temporaire())
             Assert.Contains("Echec Connection Serveur", form.textdial.Text)
             Assert.DoesNotContain("Installation OK", form.textdial.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HostGeneratesTheMapAndAPlayerInstallsIt()
+        Using serveur As New ServeurMaj()
+            Dim hote As String = ServeurMaj.Temporaire()
+            Using form As Ralterix = Etape6(hote, True, ServeurMaj.MotDePasse, "3", "2")
+                Assert.StartsWith("Vous Etes le hosteur", form.infoscarte1.Text)
+                Assert.Equal("La carte est téléchargée et installée , les joueurs peuvent cliquez sur Suivant", form.infoscarte2.Text)
+                Assert.True(form.RUN.Enabled)
+            End Using
+            Dim carte As String = File.ReadAllText(Path.Combine(hote, "Sim", "Scenarios", "Multiplayer", "carte.sdf"))
+            Assert.Contains("Destroyers=3", carte)
+            Assert.Contains("SousMarins=2", carte)
+            Dim joueur As String = ServeurMaj.Temporaire()
+            Using form As Ralterix = Etape6(joueur, False)
+                Assert.StartsWith("Attendez que le hosteur ait", form.infoscarte1.Text)
+                Assert.Equal("La carte est téléchargée et installée.", form.infoscarte2.Text)
+                Assert.True(form.RUN.Enabled)
+            End Using
+            Assert.Equal(carte, File.ReadAllText(Path.Combine(joueur, "Sim", "Scenarios", "Multiplayer", "carte.sdf")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordOrNoMapShowsTheErrorAndGoStaysDisabled()
+        Using serveur As New ServeurMaj()
+            Using form As Ralterix = Etape6(ServeurMaj.Temporaire(), False)
+                Assert.Equal("Erreur de téléchargement de la carte, cliquez sur précèdent pour recommencer", form.infoscarte2.Text)
+                Assert.False(form.RUN.Enabled)
+            End Using
+            Dim hote As String = ServeurMaj.Temporaire()
+            Using form As Ralterix = Etape6(hote, True, "faux", "3", "2")
+                Assert.Equal("Erreur de Generation de la carte, cliquez sur precedent pour recommencer", form.infoscarte2.Text)
+                Assert.False(form.RUN.Enabled)
+            End Using
+            Assert.False(File.Exists(Path.Combine(hote, "Sim", "Scenarios", "Multiplayer", "carte.sdf")))
         End Using
     End Sub
 End Class

@@ -312,6 +312,10 @@ Erreur_annul_ou_cancel:
 		frame6.Visible = True
 	End Sub
 	
+	Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+		Me.Close()
+	End Sub
+	
 	Private Sub RUN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RUN.Click
         Shell(cheminjeu.Text & "Shell\Shell.exe", AppWinStyle.MinimizedFocus)
 

@@ -112,4 +112,51 @@ Public Class RalterixTests
             Assert.False(File.Exists(Path.Combine(hote, "Sim", "Scenarios", "Multiplayer", "carte.sdf")))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub PrecedentGoesBackOneStepAtATime()
+        ServeurMaj.Proxy(ServeurMaj.PortLibre())
+        Using form As Ralterix = Etape6(ServeurMaj.Temporaire(), False)
+            Assert.True(form.Frame7.Visible)
+            form.Button4.PerformClick()
+            Assert.True(form.frame6.Visible)
+            form.Button2.PerformClick()
+            Assert.True(form.Frame5.Visible)
+            form.precedent3.PerformClick()
+            Assert.True(form.Frame4.Visible)
+            Assert.EndsWith("6. Cliquez sur l'ancre et le jeu commence.", form.RichTextBox1.Text)
+            form.precedent2.PerformClick()
+            Assert.True(form.Frame3.Visible)
+            form.precedent1.PerformClick()
+            Assert.True(form.Frame2.Visible)
+            Assert.False(form.Frame7.Visible Or form.frame6.Visible Or form.Frame5.Visible Or form.Frame4.Visible Or form.Frame3.Visible)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GoStartsTheGameShellFromTheGameFolder()
+        Using serveur As New ServeurMaj()
+            Dim jeu As String = ServeurMaj.Temporaire()
+            Directory.CreateDirectory(Path.Combine(jeu, "Shell"))
+            File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Shell.exe"), Path.Combine(jeu, "Shell", "Shell.exe"))
+            Dim trace As String = Path.Combine(jeu, "lancement.txt")
+            Using form As Ralterix = Etape6(jeu, True, ServeurMaj.MotDePasse, "5", "1")
+                form.RUN.PerformClick()
+                For essai As Integer = 1 To 300
+                    If File.Exists(trace) Then Exit For
+                    Threading.Thread.Sleep(100)
+                Next
+            End Using
+            Threading.Thread.Sleep(500)
+            Assert.Contains("Destroyers=5", File.ReadAllText(trace))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExitClosesTheForm()
+        Dim form As New Ralterix()
+        form.Show()
+        form.Button1.PerformClick()
+        Assert.True(form.IsDisposed)
+    End Sub
 End Class

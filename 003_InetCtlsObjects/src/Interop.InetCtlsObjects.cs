@@ -136,10 +136,6 @@ namespace InetCtlsObjects {
             }
         }
         
-        /// <summary>
-        /// The cast throws InvalidCastException if the object is not a connection point container.
-        /// Nothing is advised until the first handler is added.
-        /// </summary>
         event global::InetCtlsObjects.DInetEvents_StateChangedEventHandler global::InetCtlsObjects.DInetEvents_Event.StateChanged {
             add {
                 this.add_StateChanged(value);
@@ -149,6 +145,10 @@ namespace InetCtlsObjects {
             }
         }
         
+        /// <summary>
+        /// The cast throws InvalidCastException if the object is not a connection point container.
+        /// Nothing is advised until the first handler is added.
+        /// </summary>
         public DInetEvents_EventProvider(object container) {
             this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
         }

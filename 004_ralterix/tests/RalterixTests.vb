@@ -2,10 +2,14 @@ Imports System.IO
 
 Public Class RalterixTests
 
-    ''' <summary>Clicks through steps 1 to 3 with the game's Sim.exe as Mono's file dialog gives it; returns the form at step 4.</summary>
-    Private Shared Function Etape4(ByVal jeu As String) As Ralterix
+    ''' <summary>Lays out the game's Sim folder and clicks through steps 1 to 3 with its Sim.exe as Mono's file dialog gives it; returns the form at step 4.</summary>
+    Private Shared Function Etape4(ByVal jeu As String, Optional ByVal hote As Boolean = False, Optional ByVal dc As Boolean = False) As Ralterix
+        Directory.CreateDirectory(Path.Combine(jeu, "Sim", "Scenarios", "Multiplayer"))
+        File.WriteAllText(Path.Combine(jeu, "Sim", "Sim.exe"), "")
         Dim form As New Ralterix()
         form.Show()
+        form._dc_1.Checked = dc
+        form.host.Checked = hote
         form.suivant1.PerformClick()
         form.cheminjeu.Text = jeu & "/Sim/Sim.exe"
         form.suivant2.PerformClick()
@@ -16,14 +20,7 @@ Public Class RalterixTests
     ''' <summary>Goes on from step 4 to step 6 as the host (with the password and counts) or as a player.</summary>
     Private Shared Function Etape6(ByVal jeu As String, ByVal hote As Boolean, Optional ByVal motDePasse As String = "", Optional ByVal dd As String = "", Optional ByVal ss As String = "") As Ralterix
         Environment.SetEnvironmentVariable("MONO_BROWSER_ENGINE", "webkit")
-        Directory.CreateDirectory(Path.Combine(jeu, "Sim", "Scenarios", "Multiplayer"))
-        Dim form As New Ralterix()
-        form.Show()
-        form.host.Checked = hote
-        form.suivant1.PerformClick()
-        form.cheminjeu.Text = jeu & "/Sim/Sim.exe"
-        form.suivant2.PerformClick()
-        form.suivant3.PerformClick()
+        Dim form As Ralterix = Etape4(jeu, hote)
         form.suivant4.PerformClick()
         form.pass.Text = motDePasse
         form.DD.Text = dd
@@ -63,6 +60,18 @@ Public Class RalterixTests
                 Assert.Equal(File.ReadAllBytes(Path.Combine(sh2, fichier)), File.ReadAllBytes(Path.Combine(jeu, fichier)))
             Next
             Assert.False(File.Exists(Path.Combine(jeu, "log.tmp")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DestroyerCommandUpdatesFromItsOwnServerFolder()
+        Using serveur As New ServeurMaj()
+            Dim jeu As String = ServeurMaj.Temporaire()
+            Using form As Ralterix = Etape4(jeu, dc:=True)
+                Assert.Contains("3 fichier(s) mis à jour.", form.textdial.Text)
+            End Using
+            Assert.Equal(File.ReadAllBytes(Path.Combine(serveur.Dossier, "dc", "Data", "Ships", "fletcher.ddf")), File.ReadAllBytes(Path.Combine(jeu, "Data", "Ships", "fletcher.ddf")))
+            Assert.False(File.Exists(Path.Combine(jeu, "Data", "Ships", "uboat.dsf")))
         End Using
     End Sub
 

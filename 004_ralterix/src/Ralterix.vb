@@ -112,7 +112,7 @@ Erreur_annul_ou_cancel:
 		
         cheminjeu.text = Replace(cheminjeu.text, "Sim/Sim.exe", "Sim\Sim.exe")
         cheminjeu.text = Replace(cheminjeu.text, "Sim\Sim.exe", "")
-        Result = "Essai Connection Serveur" & Chr(12) & Chr(13)
+        Result = "Essai Connection Serveur" & Chr(13) & Chr(10)
         textdial.Text = Result
         Frame5.Refresh()
         If _sh2_0.Checked Then
@@ -125,7 +125,7 @@ Erreur_annul_ou_cancel:
         'telechargement file log.tmp , verif version et telecharger les differents fichiers
         DownloadPage(web & "log.tmp", cheminjeu.Text & "log.tmp")
         If Done Then
-            Result = Result + "Connection Serveur OK" + Chr(12) + Chr(13) + "Vérification de votre installation" + Chr(12) + Chr(13)
+            Result = Result + "Connection Serveur OK" + Chr(13) + Chr(10) + "Vérification de votre installation" + Chr(13) + Chr(10)
             textdial.Text = Result
             Frame5.Refresh()
             FileOpen(1, cheminjeu.Text & "log.tmp", OpenMode.Input)
@@ -203,13 +203,13 @@ Erreur_annul_ou_cancel:
                 End If
 
             Next Result1
-            Result = Result + "Installation OK" + Chr(12) + Chr(13)
-            If maj > 0 Then Result = Result & maj & " fichier(s) mis à jour." & Chr(12) & Chr(13)
+            Result = Result + "Installation OK" + Chr(13) + Chr(10)
+            If maj > 0 Then Result = Result & maj & " fichier(s) mis à jour." & Chr(13) & Chr(10)
 
             textdial.Text = Result
             textdial.Refresh()
         Else
-            Result = Result + "Echec Connection Serveur" + Chr(12) + Chr(13) + "faite precedent puis suivant pour relancer la connection"
+            Result = Result + "Echec Connection Serveur" + Chr(13) + Chr(10) + "faite precedent puis suivant pour relancer la connection"
 
         End If
 

@@ -52,7 +52,7 @@ Public Class RalterixTests
             File.Copy(Path.Combine(sh2, "lisezmoi.txt"), Path.Combine(jeu, "lisezmoi.txt"))
             File.WriteAllText(Path.Combine(jeu, "Data", "Ships", "uboat.dsf"), File.ReadAllText(Path.Combine(sh2, "Data", "Ships", "uboat.dsf")).Replace("17", "18"))
             Using form As Ralterix = Etape4(jeu)
-                Assert.Contains("Installation OK", form.textdial.Text)
+                Assert.Contains("Installation OK", form.textdial.Lines)
                 Assert.Contains("2 fichier(s) mis à jour.", form.textdial.Text)
                 Assert.True(form.suivant4.Enabled)
             End Using

@@ -67,6 +67,7 @@ Public Class RalterixTests
     Public Sub DestroyerCommandUpdatesFromItsOwnServerFolder()
         Using serveur As New ServeurMaj()
             Dim jeu As String = ServeurMaj.Temporaire()
+            Directory.CreateDirectory(Path.Combine(jeu, "Data"))
             Using form As Ralterix = Etape4(jeu, dc:=True)
                 Assert.Contains("3 fichier(s) mis à jour.", form.textdial.Text)
             End Using

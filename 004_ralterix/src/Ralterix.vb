@@ -116,10 +116,10 @@ Erreur_annul_ou_cancel:
         textdial.Text = Result
         Frame5.Refresh()
         If _sh2_0.Checked Then
-            web = "http://serveur-maj.example/sh2/"
+            web = "https://serveur-maj.example/sh2/"
         End If
         If _dc_1.Checked Then
-            web = "http://serveur-maj.example/dc/"
+            web = "https://serveur-maj.example/dc/"
         End If
 
         'telechargement file log.tmp , verif version et telecharger les differents fichiers
@@ -280,7 +280,7 @@ Erreur_annul_ou_cancel:
                 Application.DoEvents()
             End While
             If WebBrowser1.Document.Body.InnerHtml = "OK" Then
-                DownloadPage("http://serveur-maj.example/multi/carte.sdf", cheminjeu.Text & "Sim\Scenarios\Multiplayer\carte.sdf")
+                DownloadPage("https://serveur-maj.example/multi/carte.sdf", cheminjeu.Text & "Sim\Scenarios\Multiplayer\carte.sdf")
                 If Done Then
 
                     infoscarte2.Text = "La carte est téléchargée et installée , les joueurs peuvent cliquez sur Suivant"
@@ -295,7 +295,7 @@ Erreur_annul_ou_cancel:
             End If
         Else
 
-            DownloadPage("http://serveur-maj.example/multi/carte.sdf", cheminjeu.Text & "Sim\Scenarios\Multiplayer\carte.sdf")
+            DownloadPage("https://serveur-maj.example/multi/carte.sdf", cheminjeu.Text & "Sim\Scenarios\Multiplayer\carte.sdf")
             If Done Then
 
                 infoscarte2.Text = "La carte est téléchargée et installée."

@@ -46,6 +46,7 @@ Public Class RalterixTests
     <Fact>
     Public Sub UpdateDownloadsMissingAndChangedFilesOnly()
         Using serveur As New ServeurMaj()
+            Environment.SetEnvironmentVariable("http_proxy", Nothing) ' the update reaches its server over https alone
             Dim jeu As String = ServeurMaj.Temporaire()
             Dim sh2 As String = Path.Combine(serveur.Dossier, "sh2")
             Directory.CreateDirectory(Path.Combine(jeu, "Data", "Ships"))
@@ -98,6 +99,7 @@ Public Class RalterixTests
             Assert.Contains("Destroyers=3", carte)
             Assert.Contains("SousMarins=2", carte)
             Dim joueur As String = ServeurMaj.Temporaire()
+            Environment.SetEnvironmentVariable("http_proxy", Nothing) ' the map reaches players over https alone
             Using form As Ralterix = Etape6(joueur, False)
                 Assert.StartsWith("Attendez que le hosteur ait", form.infoscarte1.Text)
                 Assert.Equal("La carte est téléchargée et installée.", form.infoscarte2.Text)

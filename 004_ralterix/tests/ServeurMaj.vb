@@ -1,4 +1,4 @@
-''' <summary>Starts the update server stand-in (stubs/serveur-maj) on a copy of its sample folder and points http_proxy at it.</summary>
+''' <summary>Starts the update server stand-in (stubs/serveur-maj) on a copy of its sample folder, points http_proxy and https_proxy at it and trusts its certificate.</summary>
 Friend NotInheritable Class ServeurMaj
     Implements IDisposable
 
@@ -11,7 +11,8 @@ Friend NotInheritable Class ServeurMaj
         Dim exemple As String = System.IO.Path.Combine(Racine, "stubs", "serveur-maj", "www")
         My.Computer.FileSystem.CopyDirectory(exemple, Dossier)
         Dim port As Integer = PortLibre()
-        processus = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" --port {1} --dossier ""{2}"" --pass {3}", System.IO.Path.Combine(Racine, "stubs", "serveur-maj", "serveur.py"), port, Dossier, MotDePasse)) With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim certificat As String = System.IO.Path.Combine(Temporaire(), "serveur-maj.pem")
+        processus = Process.Start(New ProcessStartInfo("python3", String.Format("""{0}"" --port {1} --dossier ""{2}"" --pass {3} --certificat ""{4}""", System.IO.Path.Combine(Racine, "stubs", "serveur-maj", "serveur.py"), port, Dossier, MotDePasse, certificat)) With {.UseShellExecute = False, .RedirectStandardError = True})
         processus.BeginErrorReadLine()
         For essai As Integer = 1 To 100
             Try
@@ -23,11 +24,13 @@ Friend NotInheritable Class ServeurMaj
             End Try
         Next
         Proxy(port)
+        Environment.SetEnvironmentVariable("CURL_CA_BUNDLE", certificat)
     End Sub
 
     ''' <summary>Points the program's server name at this machine, as the start command does.</summary>
     Public Shared Sub Proxy(ByVal port As Integer)
         Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & port)
+        Environment.SetEnvironmentVariable("https_proxy", "http://127.0.0.1:" & port)
     End Sub
 
     Public Shared Function PortLibre() As Integer

@@ -1,13 +1,17 @@
 #!/usr/bin/env python3
 """Stand-in for the update and map server (serveur-maj.example), which can't be had here.
 
-Listens on 127.0.0.1; takes requests as a proxy receives them (absolute URL) as well as plain ones.
+Listens on 127.0.0.1; takes requests as a proxy receives them (absolute URL) as well as plain ones, and https
+through a proxy's CONNECT tunnel, under the certificate for serveur-maj.example given by --certificat (made with
+openssl where missing), which its clients trust.
 Serves a folder: /sh2/... and /dc/... from its sh2/ and dc/; /<game>/log.tmp is computed from the
 files under that game's folder. /multi/carte.php?pass=P&dd=N&ss=M writes multi/carte.sdf when P is
 the password given and N and M are whole numbers.
 """
 import argparse
 import os
+import ssl
+import subprocess
 from http.server import BaseHTTPRequestHandler, ThreadingHTTPServer
 from urllib.parse import parse_qs, unquote, urlsplit
 
@@ -42,7 +46,26 @@ def carte(dossier, mot_de_passe, requete):
     return "OK"
 
 
+def certificat(chemin):
+    """The server's certificate for serveur-maj.example at chemin, its key at chemin + ".cle"; made where missing."""
+    if not os.path.isfile(chemin):
+        subprocess.run(["openssl", "req", "-x509", "-newkey", "rsa:2048", "-nodes", "-days", "30", "-subj",
+                        "/CN=serveur-maj.example", "-addext", "subjectAltName=DNS:serveur-maj.example",
+                        "-keyout", chemin + ".cle", "-out", chemin], check=True, capture_output=True)
+    contexte = ssl.create_default_context(ssl.Purpose.CLIENT_AUTH)
+    contexte.load_cert_chain(chemin, chemin + ".cle")
+    return contexte
+
+
 class Gestionnaire(BaseHTTPRequestHandler):
+    def do_CONNECT(self):
+        """A proxy's tunnel to serveur-maj.example:443: TLS, then the same requests as above."""
+        self.send_response(200)
+        self.end_headers()
+        self.close_connection = True
+        with self.server.tls.wrap_socket(self.connection, server_side=True) as tunnel:
+            Gestionnaire(tunnel, self.client_address, self.server)
+
     def do_GET(self):
         url = urlsplit(self.path)
         chemin = unquote(url.path).replace("\\", "/")
@@ -72,9 +95,11 @@ def main():
     p.add_argument("--port", type=int, required=True)
     p.add_argument("--dossier", required=True, help="folder holding sh2/, dc/ and multi/")
     p.add_argument("--pass", dest="mot_de_passe", required=True, help="the map generator's password")
+    p.add_argument("--certificat", required=True, help="the https certificate (PEM); made there where missing")
     a = p.parse_args()
     serveur = ThreadingHTTPServer(("127.0.0.1", a.port), Gestionnaire)
     serveur.dossier, serveur.mot_de_passe = os.path.abspath(a.dossier), a.mot_de_passe
+    serveur.tls = certificat(a.certificat)
     serveur.serve_forever()
 
 

@@ -30,16 +30,17 @@ Friend Class Ralterix
 		Dim FileNum As Integer
 		Dim f As String
 		
-		' Delete the file if it exists.
+		' The file, if it exists, is deleted and replaced only once the download has arrived beside it.
 		f = Dir(FileName)
 		Debug.Print(f)
-		If f <> "" Then Kill(FileName)
 		
 		'Downloads the file.
 		
-		FileNum = URLDownloadToFile(0, URL, FileName, 0, 0)
+		FileNum = URLDownloadToFile(0, URL, FileName & ".maj", 0, 0)
 		
-		Done = Dir(FileName) <> ""
+		Done = Dir(FileName & ".maj") <> ""
+		If Done And f <> "" Then Kill(FileName)
+		If Done Then Rename(FileName & ".maj", FileName)
 	End Function
 	
 	Private Function EstDansDossier(ByVal dossier As String, ByVal chemin As String) As Boolean
@@ -132,16 +133,19 @@ Erreur_annul_ou_cancel:
 
             Result1 = 0
             taille = 0
-            While Not EOF(1)
+            Try
+                While Not EOF(1)
 
-                Input(1, filename_path(Result1))
-                Input(1, filename_nom(Result1))
-                Input(1, ver(Result1))
-                Input(1, filename_path1(Result1))
+                    Input(1, filename_path(Result1))
+                    Input(1, filename_nom(Result1))
+                    Input(1, ver(Result1))
+                    Input(1, filename_path1(Result1))
 
-                Result1 = Result1 + 1
-            End While
-            FileClose(1)
+                    Result1 = Result1 + 1
+                End While
+            Finally
+                FileClose(1)
+            End Try
             Kill(cheminjeu.Text & "log.tmp")
             'verifs
 

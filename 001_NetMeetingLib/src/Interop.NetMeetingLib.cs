@@ -203,7 +203,12 @@ namespace NetMeetingLib
       m_ConnectionPointContainer = ((IConnectionPointContainer)(container));
     }
     
-    public void Finalize()
+    ~_INetMeetingEvents_EventProvider()
+    {
+      this.Cleanup();
+    }
+    
+    private void Cleanup()
     {
       // Unadvises every sink still listed, then releases the connection point; nothing is thrown.
       System.Threading.Monitor.Enter(this);
@@ -231,7 +236,7 @@ namespace NetMeetingLib
     
     public void Dispose()
     {
-      this.Finalize();
+      this.Cleanup();
       System.GC.SuppressFinalize(this);
     }
   }

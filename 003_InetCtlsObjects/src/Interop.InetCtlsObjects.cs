@@ -153,8 +153,12 @@ namespace InetCtlsObjects {
             this.m_ConnectionPointContainer = ((System.Runtime.InteropServices.ComTypes.IConnectionPointContainer)(container));
         }
         
+        ~DInetEvents_EventProvider() {
+            this.Cleanup();
+        }
+        
         /// <summary>Unadvises every sink still listed and releases the connection point; throws nothing.</summary>
-        public void Finalize() {
+        private void Cleanup() {
             lock (this) {
                 try {
                     if ((this.m_ConnectionPoint != null)) {
@@ -174,7 +178,7 @@ namespace InetCtlsObjects {
         public void Dispose() {
             // Disposing runs the same cleanup as finalization and then suppresses the finalizer,
             // so that cleanup does not run a second time later.
-            this.Finalize();
+            this.Cleanup();
             System.GC.SuppressFinalize(this);
         }
     }

@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Threading;
 using System.Windows.Forms;
 using AxNetMeetingLib;
 using InetCtlsObjects;
@@ -58,6 +59,19 @@ namespace Interop.Tests
             Assert.Empty(points.Sinks);
             Assert.Equal(new[] { 1, 2 }, points.Unadvised);
         }
+
+        [Fact]
+        public void AProviderLeftUndisposedUnadvisesItsSinksWhenCollected()
+        {
+            ConnectionPoints points = new ConnectionPoints(typeof(_INetMeetingEvents));
+            // Subscribed on a thread of its own, so that no stack still points at the provider when it is collected.
+            Thread thread = new Thread(() => ((_INetMeetingEvents_Event)new _INetMeetingEvents_EventProvider(points)).ConferenceEnded += () => { });
+            thread.Start();
+            thread.Join();
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
+            Assert.Equal(new[] { 1 }, points.Unadvised);
+        }
     }
 
     public class InetEventsTests
@@ -93,6 +107,19 @@ namespace Interop.Tests
             provider.Dispose();
             Assert.Empty(points.Sinks);
             Assert.Equal(new[] { 1, 2 }, points.Unadvised);
+        }
+
+        [Fact]
+        public void AProviderLeftUndisposedUnadvisesItsSinksWhenCollected()
+        {
+            ConnectionPoints points = new ConnectionPoints(typeof(DInetEvents));
+            // Subscribed on a thread of its own, so that no stack still points at the provider when it is collected.
+            Thread thread = new Thread(() => ((DInetEvents_Event)new DInetEvents_EventProvider(points)).StateChanged += state => { });
+            thread.Start();
+            thread.Join();
+            GC.Collect();
+            GC.WaitForPendingFinalizers();
+            Assert.Equal(new[] { 1 }, points.Unadvised);
         }
     }
 

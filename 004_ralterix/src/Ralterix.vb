@@ -27,19 +27,18 @@ Friend Class Ralterix
 	Private Declare Function URLDownloadToFile Lib "urlmon" Alias "URLDownloadToFileA"(ByVal pCaller As Integer, ByVal szURL As String, ByVal szFileName As String, ByVal dwReserved As Integer, ByVal lpfnCB As Integer) As Integer
 	
 	Public Function DownloadPage(ByVal URL As String, ByVal FileName As String) As Boolean
-		Dim FileNum As Integer
-		Dim f As String
+		Dim existant As String
 		
 		' The file, if it exists, is deleted and replaced only once the download has arrived beside it.
-		f = Dir(FileName)
-		Debug.Print(f)
+		existant = Dir(FileName)
+		Debug.Print(existant)
 		
 		'Downloads the file.
 		
-		FileNum = URLDownloadToFile(0, URL, FileName & ".maj", 0, 0)
+		URLDownloadToFile(0, URL, FileName & ".maj", 0, 0)
 		
 		Done = Dir(FileName & ".maj") <> ""
-		If Done And f <> "" Then Kill(FileName)
+		If Done And existant <> "" Then Kill(FileName)
 		If Done Then Rename(FileName & ".maj", FileName)
 	End Function
 	
@@ -94,14 +93,14 @@ Erreur_annul_ou_cancel:
 		Me.suivant4.Enabled = False
 		Dim v As Byte
 		Dim ver(4500) As Object
-        Dim Result3 As Object
-        Dim Result9 As Object
-        Dim Result10 As Integer
-        Dim Result As Object
-		Dim Result1 As Object
+        Dim somme As Object
+        Dim dernier As Object
+        Dim position As Integer
+        Dim rapport As Object
+		Dim indice As Object
 		Dim taille As Object
 		
-		Dim filename_path1(4500) As Object
+		Dim filename_taille(4500) As Object
 		Dim filename_path(4500) As Object
 		Dim filename_ext As String
         Dim filename_nom(4500) As String
@@ -109,12 +108,10 @@ Erreur_annul_ou_cancel:
 		
 		maj = 0
 		
-		cheminjeu.text = cheminjeu.text
-		
         cheminjeu.text = Replace(cheminjeu.text, "Sim/Sim.exe", "Sim\Sim.exe")
         cheminjeu.text = Replace(cheminjeu.text, "Sim\Sim.exe", "")
-        Result = "Essai Connection Serveur" & Chr(13) & Chr(10)
-        textdial.Text = Result
+        rapport = "Essai Connection Serveur" & Chr(13) & Chr(10)
+        textdial.Text = rapport
         Frame5.Refresh()
         If _sh2_0.Checked Then
             web = "https://serveur-maj.example/sh2/"
@@ -126,22 +123,22 @@ Erreur_annul_ou_cancel:
         'telechargement file log.tmp , verif version et telecharger les differents fichiers
         DownloadPage(web & "log.tmp", cheminjeu.Text & "log.tmp")
         If Done Then
-            Result = Result + "Connection Serveur OK" + Chr(13) + Chr(10) + "Vérification de votre installation" + Chr(13) + Chr(10)
-            textdial.Text = Result
+            rapport = rapport + "Connection Serveur OK" + Chr(13) + Chr(10) + "Vérification de votre installation" + Chr(13) + Chr(10)
+            textdial.Text = rapport
             Frame5.Refresh()
             FileOpen(1, cheminjeu.Text & "log.tmp", OpenMode.Input)
 
-            Result1 = 0
+            indice = 0
             taille = 0
             Try
                 While Not EOF(1)
 
-                    Input(1, filename_path(Result1))
-                    Input(1, filename_nom(Result1))
-                    Input(1, ver(Result1))
-                    Input(1, filename_path1(Result1))
+                    Input(1, filename_path(indice))
+                    Input(1, filename_nom(indice))
+                    Input(1, ver(indice))
+                    Input(1, filename_taille(indice))
 
-                    Result1 = Result1 + 1
+                    indice = indice + 1
                 End While
             Finally
                 FileClose(1)
@@ -149,75 +146,75 @@ Erreur_annul_ou_cancel:
             Kill(cheminjeu.Text & "log.tmp")
             'verifs
 
-            Result9 = Result1 - 1
-            For Result1 = 0 To Result9
+            dernier = indice - 1
+            For indice = 0 To dernier
 
-                textdial.Text = Result & "Vérification fichier " & Result1 & "/" & Result9
+                textdial.Text = rapport & "Vérification fichier " & indice & "/" & dernier
                 textdial.Refresh()
-                filename_ext = UCase(Microsoft.VisualBasic.Right(filename_nom(Result1), 3))
-                If Not EstDansDossier(cheminjeu.Text, cheminjeu.Text & filename_path(Result1)) Or Not EstDansDossier(cheminjeu.Text, cheminjeu.Text & filename_path(Result1) & filename_nom(Result1)) Then
+                filename_ext = UCase(Microsoft.VisualBasic.Right(filename_nom(indice), 3))
+                If Not EstDansDossier(cheminjeu.Text, cheminjeu.Text & filename_path(indice)) Or Not EstDansDossier(cheminjeu.Text, cheminjeu.Text & filename_path(indice) & filename_nom(indice)) Then
                     Continue For
                 End If
-                If Dir(cheminjeu.Text & filename_path(Result1), FileAttribute.Directory) = "" Then
+                If Dir(cheminjeu.Text & filename_path(indice), FileAttribute.Directory) = "" Then
 
-                    MkDir(cheminjeu.Text & filename_path(Result1))
+                    MkDir(cheminjeu.Text & filename_path(indice))
                 End If
                 'Verif EXISTE
-                If Dir(cheminjeu.Text & filename_path(Result1) & filename_nom(Result1), FileAttribute.Normal) = "" Then
-                    Result3 = 1
+                If Dir(cheminjeu.Text & filename_path(indice) & filename_nom(indice), FileAttribute.Normal) = "" Then
+                    somme = 1
                 Else
-                    FileOpen(2, cheminjeu.Text & filename_path(Result1) & filename_nom(Result1), OpenMode.Binary, OpenAccess.Read)
-                    taille = FileLen(cheminjeu.Text & filename_path(Result1) & filename_nom(Result1))
+                    FileOpen(2, cheminjeu.Text & filename_path(indice) & filename_nom(indice), OpenMode.Binary, OpenAccess.Read)
+                    taille = FileLen(cheminjeu.Text & filename_path(indice) & filename_nom(indice))
 
-                    Result3 = 0
+                    somme = 0
 
                     If filename_ext = "DSF" Or filename_ext = "DDF" Or filename_ext = "ADF" Or filename_ext = "UDF" Or filename_ext = "INI" Or filename_ext = "SDF" Then
 
                         'verification si version = version serveur
 
-                        If taille = filename_path1(Result1) Then
+                        If taille = filename_taille(indice) Then
                             'verification de la taille 
 
-                            For Result10 = 1 To taille
-                                FileGet(2, v, Result10)
-                                Result3 = Result3 + v
+                            For position = 1 To taille
+                                FileGet(2, v, position)
+                                somme = somme + v
                                 Application.DoEvents()
-                            Next Result10
+                            Next position
                         End If
                     End If
                     FileClose(2)
                 End If
 
-                If Result3 > 0 And Result3 <> ver(Result1) Or taille <> filename_path1(Result1) Then
+                If somme > 0 And somme <> ver(indice) Or taille <> filename_taille(indice) Then
 
-                    textdial.Text = Result & "telechargement " & filename_nom(Result1) & " en cours"
+                    textdial.Text = rapport & "telechargement " & filename_nom(indice) & " en cours"
                     textdial.Refresh()
 
-                    DownloadPage(web & filename_path(Result1) & filename_nom(Result1), cheminjeu.Text & filename_path(Result1) & filename_nom(Result1))
+                    DownloadPage(web & filename_path(indice) & filename_nom(indice), cheminjeu.Text & filename_path(indice) & filename_nom(indice))
                     If Done Then
-                        textdial.Text = Result & "telechargement " & filename_nom(Result1) & " reussi"
+                        textdial.Text = rapport & "telechargement " & filename_nom(indice) & " reussi"
                         textdial.Refresh()
                         maj = maj + 1
 
                     Else
-                        textdial.Text = Result & "telechargement " & filename_nom(Result1) & " en echec"
+                        textdial.Text = rapport & "telechargement " & filename_nom(indice) & " en echec"
                         textdial.Refresh()
                     End If
 
                 End If
 
-            Next Result1
-            Result = Result + "Installation OK" + Chr(13) + Chr(10)
-            If maj > 0 Then Result = Result & maj & " fichier(s) mis à jour." & Chr(13) & Chr(10)
+            Next indice
+            rapport = rapport + "Installation OK" + Chr(13) + Chr(10)
+            If maj > 0 Then rapport = rapport & maj & " fichier(s) mis à jour." & Chr(13) & Chr(10)
 
-            textdial.Text = Result
+            textdial.Text = rapport
             textdial.Refresh()
         Else
-            Result = Result + "Echec Connection Serveur" + Chr(13) + Chr(10) + "faite precedent puis suivant pour relancer la connection"
+            rapport = rapport + "Echec Connection Serveur" + Chr(13) + Chr(10) + "faite precedent puis suivant pour relancer la connection"
 
         End If
 
-        textdial.Text = Result
+        textdial.Text = rapport
 
         suivant4.Enabled = True
 	End Sub
@@ -240,7 +237,7 @@ Erreur_annul_ou_cancel:
 
     End Sub
 	
-	Private Sub suivant1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles suivant1.Click
+	Private Sub suivant1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles suivant1.Click
 		Frame2.Visible = False
 		Frame3.Visible = True
 	End Sub

@@ -53,10 +53,8 @@ namespace NetMeetingLib
     
     private void Init()
     {
-      IConnectionPoint tmp0 = null;
-      System.Guid IID_I_INetMeetingEvents = new System.Guid(new byte[] {44, 175, 155, 62, 121, 122, 210, 17, 147, 52, 0, 0, 248, 117, 174, 23});
-      m_ConnectionPointContainer.FindConnectionPoint(ref IID_I_INetMeetingEvents, out tmp0);
-      m_ConnectionPoint = ((IConnectionPoint)(tmp0));
+      System.Guid IID_INetMeetingEvents = typeof(_INetMeetingEvents).GUID;
+      m_ConnectionPointContainer.FindConnectionPoint(ref IID_INetMeetingEvents, out m_ConnectionPoint);
       m_aEventSinkHelpers = new System.Collections.ArrayList();
     }
     

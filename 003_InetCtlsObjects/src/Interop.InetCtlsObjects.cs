@@ -41,31 +41,10 @@ namespace InetCtlsObjects {
         private System.Runtime.InteropServices.ComTypes.IConnectionPoint m_ConnectionPoint;
         
         private void Init() {
-            System.Runtime.InteropServices.ComTypes.IConnectionPoint tempConnectionPoint = null;
-            System.Guid tmpGuid;
-            byte[] tmpBytes = new byte[16];
-            tmpBytes[0] = ((byte)(146));
-            tmpBytes[1] = ((byte)(146));
-            tmpBytes[2] = ((byte)(229));
-            tmpBytes[3] = ((byte)(72));
-            tmpBytes[4] = ((byte)(128));
-            tmpBytes[5] = ((byte)(152));
-            tmpBytes[6] = ((byte)(207));
-            tmpBytes[7] = ((byte)(17));
-            tmpBytes[8] = ((byte)(151));
-            tmpBytes[9] = ((byte)(84));
-            tmpBytes[10] = ((byte)(0));
-            tmpBytes[11] = ((byte)(170));
-            tmpBytes[12] = ((byte)(0));
-            tmpBytes[13] = ((byte)(192));
-            tmpBytes[14] = ((byte)(9));
-            tmpBytes[15] = ((byte)(8));
-            tmpGuid = new System.Guid(tmpBytes);
-            // The 16 bytes form the interface ID that is passed to FindConnectionPoint. If the
-            // container has no connection point for it, the call fails and no handler is
-            // registered.
-            m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tempConnectionPoint);
-            this.m_ConnectionPoint = tempConnectionPoint;
+            System.Guid iid = typeof(global::InetCtlsObjects.DInetEvents).GUID;
+            // If the container has no connection point for DInetEvents, the call fails and no
+            // handler is registered.
+            m_ConnectionPointContainer.FindConnectionPoint(ref iid, out this.m_ConnectionPoint);
             // A new list is made each time Init runs, so sinks left from an earlier connection
             // point are never reused.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -111,9 +90,8 @@ namespace InetCtlsObjects {
                     // The static Equals compares delegates by value, so a different delegate
                     // instance for the same method and target still matches. A null value never
                     // matches, because stored null delegates are skipped.
-                    if ((((sinkHelper.m_StateChangedDelegate != null) 
-                                && Equals(sinkHelper.m_StateChangedDelegate, value)) 
-                                == true)) {
+                    if (((sinkHelper.m_StateChangedDelegate != null) 
+                                && Equals(sinkHelper.m_StateChangedDelegate, value))) {
                         this.m_aEventSinkHelpers.RemoveAt(index);
                         // Unadvise needs the cookie that Advise returned for this sink. Without
                         // this call the control would keep calling a sink that is no longer in the

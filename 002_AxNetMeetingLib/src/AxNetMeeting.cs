@@ -23,16 +23,14 @@ namespace AxNetMeetingLib
 
         public virtual void ConferenceStarted()
         {
-            EventArgs eventArgs = new EventArgs();
             // The sender is the hosting control, not this sink, so handlers get the AxNetMeeting
             // they subscribed to.
-            parent.RaiseOnConferenceStarted(parent, eventArgs);
+            parent.RaiseOnConferenceStarted(parent, new EventArgs());
         }
 
         public virtual void ConferenceEnded()
         {
-            EventArgs eventArgs = new EventArgs();
-            parent.RaiseOnConferenceEnded(parent, eventArgs);
+            parent.RaiseOnConferenceEnded(parent, new EventArgs());
         }
     }
 
@@ -97,8 +95,7 @@ namespace AxNetMeetingLib
             {
                 throw new AxHost.InvalidActiveXStateException("Version", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int retVal = ocx.Version();
-            return retVal;
+            return ocx.Version();
         }
 
         public virtual void UnDock()
@@ -116,8 +113,7 @@ namespace AxNetMeetingLib
             {
                 throw new AxHost.InvalidActiveXStateException("IsInConference", AxHost.ActiveXInvokeKind.MethodInvoke);
             }
-            int retVal = ocx.IsInConference();
-            return retVal;
+            return ocx.IsInConference();
         }
 
         public virtual void CallTo(string strCallToString)
